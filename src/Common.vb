@@ -31,4 +31,36 @@ Module Common
         MessageBox.Show(Message, APP_NAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
+    ''' <summary>
+    ''' CaseOption is an index into PreferencesForm.CaseOptions. Capitalized Case starts a word
+    ''' after anything but a letter, digit or apostrophe; Sentence Case starts a sentence at the
+    ''' beginning and after ".", "!" or "?".
+    ''' </summary>
+    Public Function ConvertStringCase(Text As String, CaseOption As Integer) As String
+        Select Case CaseOption
+            Case 1 ' Reverse Case
+                Return New String(Text.Select(Function(c) If(Char.IsUpper(c), Char.ToLower(c), Char.ToUpper(c))).ToArray())
+            Case 2 ' Upper Case
+                Return Text.ToUpper()
+            Case 3 ' Lower Case
+                Return Text.ToLower()
+            Case 4, 5 ' Capitalized Case, Sentence Case
+                Dim Chars() As Char = Text.ToLower().ToCharArray()
+                Dim AtStart As Boolean = True
+                For i = 0 To Chars.Length - 1
+                    If Char.IsLetterOrDigit(Chars(i)) Then
+                        If AtStart Then Chars(i) = Char.ToUpper(Chars(i))
+                        AtStart = False
+                    ElseIf CaseOption = 4 Then
+                        AtStart = Chars(i) <> "'"c
+                    ElseIf ".!?".Contains(Chars(i)) Then
+                        AtStart = True
+                    End If
+                Next
+                Return New String(Chars)
+            Case Else ' Do Nothing
+                Return Text
+        End Select
+    End Function
+
 End Module

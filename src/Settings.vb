@@ -20,7 +20,7 @@ Module Settings
             MessageBox.Show($"{IO.Path.GetFileName(Common.AppExePath)}.config " &
                             $"file is missing! Please download {Common.APP_NAME} " &
                             "again from lantevan.com")
-            Application.Exit()
+            Environment.Exit(1)
         End If
         Return path
     End Function
