@@ -27,6 +27,8 @@ Module Starter
     ''' then returns False at once.
     ''' </summary>
     Private ReadOnly Mutex As New Mutex(True, Common.APP_NAME)
+    ' Held here so the hook's delegate lives as long as the hook that calls it.
+    Private ReadOnly KeyboardHookProc As NativeMethods.LowLevelKeyboardProc = AddressOf KeyboardHook
 
     Function GetKeyboardHookID() As IntPtr
         Using curProcess As Process = Process.GetCurrentProcess()
@@ -34,7 +36,7 @@ Module Starter
                 ' Thread id 0 with WH_KEYBOARD_LL hooks every desktop thread. Callbacks arrive
                 ' through this thread's message loop, so Application.Run must be pumping.
                 Return NativeMethods.SetWindowsHookEx(
-                    NativeConstants.WH_KEYBOARD_LL, AddressOf KeyboardHook,
+                    NativeConstants.WH_KEYBOARD_LL, KeyboardHookProc,
                     NativeMethods.GetModuleHandle(curModule.ModuleName), 0)
             End Using
         End Using
