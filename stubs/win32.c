@@ -102,8 +102,12 @@ int AddClipboardFormatListener(intptr_t hwnd)
     pthread_t thread;
     l->hwnd = (Window)hwnd;
     l->dpy = XOpenDisplay(NULL);
-    if (!l->dpy || !XFixesQueryExtension(l->dpy, &l->event_base, &error_base))
+    if (!l->dpy || !XFixesQueryExtension(l->dpy, &l->event_base, &error_base)) {
+        if (l->dpy)
+            XCloseDisplay(l->dpy);
+        free(l);
         return 0;
+    }
     XFixesSelectSelectionInput(l->dpy, DefaultRootWindow(l->dpy),
                                XInternAtom(l->dpy, "CLIPBOARD", False),
                                XFixesSetSelectionOwnerNotifyMask);

@@ -5,16 +5,12 @@
 Public Class HookTests
     Private Const VK_CAPITAL As Byte = &H14, VK_CONTROL As Byte = &H11, KEYEVENTF_KEYUP As Integer = 2
 
-    Private Shared Function Preferences() As PreferencesForm
-        Return Global.SmartCapsLock.My.MyProject.Forms.PreferencesForm
-    End Function
-
     ''' <summary>
     ''' As Starter.Main does it.
     ''' </summary>
     Private Shared Sub InstallHookAndListener()
         Assert.NotEqual(IntPtr.Zero, Starter.GetKeyboardHookID())
-        Assert.True(NativeMethods.AddClipboardFormatListener(Preferences().Handle))
+        Assert.True(NativeMethods.AddClipboardFormatListener(DefaultPreferences().Handle))
     End Sub
 
     Private Shared Sub PressCapsLock(Expected As String, Optional HeldKey As Byte = 0,
@@ -57,9 +53,9 @@ Public Class HookTests
         OnUiThread(
             Sub()
                 InstallHookAndListener()
-                Preferences().cbCapsLockOn.SelectedIndex = 2
-                Preferences().cbCapsLockOnShift.SelectedIndex = 4
-                Preferences().cbCapsLockOnCtrl.SelectedIndex = 1
+                DefaultPreferences().cbCapsLockOn.SelectedIndex = 2
+                DefaultPreferences().cbCapsLockOnShift.SelectedIndex = 4
+                DefaultPreferences().cbCapsLockOnCtrl.SelectedIndex = 1
                 PressCapsLock("hello WORLD. BYE now")
                 PressCapsLock("hello World. Bye now", NativeConstants.VK_SHIFT)
                 PressCapsLock("hello wORLD. BYE now", VK_CONTROL,
@@ -72,7 +68,7 @@ Public Class HookTests
         OnUiThread(
             Sub()
                 InstallHookAndListener()
-                Preferences().cbCapsLockOn.SelectedIndex = 0
+                DefaultPreferences().cbCapsLockOn.SelectedIndex = 0
                 PressCapsLock("hello World. bye now")
             End Sub)
     End Sub

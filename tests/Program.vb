@@ -25,6 +25,21 @@ Module Program
         Failure?.Throw()
     End Sub
 
+    ''' <summary>
+    ''' The program's own PreferencesForm, which it makes for the thread that asks.
+    ''' </summary>
+    Function DefaultPreferences() As PreferencesForm
+        Return Global.SmartCapsLock.My.MyProject.Forms.PreferencesForm
+    End Function
+
+    ''' <summary>
+    ''' The values written for Key in the config file.
+    ''' </summary>
+    Function SavedValues(Key As String) As IEnumerable(Of String)
+        Return From el In XDocument.Load(Common.AppExePath & ".config").<configuration>.<appSettings>.<add>
+               Where el.@key = Key Select el.@value
+    End Function
+
     <STAThread>
     Function Main() As Integer
         ' Each run starts from the config file as the program ships it.

@@ -13,8 +13,7 @@ Public Class SettingsTests
         Assert.Equal(3, Settings.IntegerSetting("SettingsTest", 1))
 
         Settings.SaveSettings()
-        Dim Saved = XDocument.Load(Common.AppExePath & ".config").<configuration>.<appSettings>.<add>
-        Assert.Equal({"3"}, From el In Saved Where el.@key = "SettingsTest" Select el.@value)
+        Assert.Equal({"3"}, SavedValues("SettingsTest"))
     End Sub
 
 End Class

@@ -8,14 +8,13 @@ Public Class StarterTests
                 AddHandler Later.Tick,
                     Sub()
                         Later.Dispose()
-                        Global.SmartCapsLock.My.MyProject.Forms.PreferencesForm.cbCapsLockOnWin.SelectedIndex = 3
+                        DefaultPreferences().cbCapsLockOnWin.SelectedIndex = 3
                         ' What the "Exit SmartCapsLock" menu item does.
                         Application.Exit()
                     End Sub
                 Starter.Main()
             End Sub)
-        Dim Saved = XDocument.Load(Common.AppExePath & ".config").<configuration>.<appSettings>.<add>
-        Assert.Equal({"3"}, From el In Saved Where el.@key = "cbCapsLockOnWin" Select el.@value)
+        Assert.Equal({"3"}, SavedValues("cbCapsLockOnWin"))
     End Sub
 
 End Class
