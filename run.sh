@@ -28,7 +28,8 @@ if [ -z "${DISPLAY:-}" ]; then
   while [ ! -s "$display_file" ]; do sleep 0.1; done
   export DISPLAY=:$(cat "$display_file")
   # RandomPlacement: twm would otherwise grab the server until a new window is placed by hand.
-  twm -f /dev/stdin >/dev/null 2>&1 <<< RandomPlacement &
+  # LC_ALL=C: in a UTF-8 locale twm finds no fontset among the fonts installed and exits.
+  LC_ALL=C twm -f /dev/stdin >/dev/null 2>&1 <<< RandomPlacement &
   trayer --edge top --align right >/dev/null 2>&1 &
   sleep 1
 fi

@@ -102,8 +102,13 @@ Module Hook
             Clipboard.SetDataObject(result, True)
             SendKeys.SendWait("^v")
         End If
-        ' safe to restore the clipboard here
-        ' since we are in the main UI thread
+        ' The focused application reads the clipboard when it handles the paste keys, in its own
+        ' time, so the clipboard is restored only after a pause in which messages are still pumped.
+        Dim RestoreAt As Date = Now.AddMilliseconds(200)
+        Do While Now < RestoreAt
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
         If Not String.IsNullOrEmpty(Backup) Then Clipboard.SetDataObject(Backup, True)
         ' Flags 0 sends a key-down, restoring the held Ctrl.
         If CtrlKeyDown Then NativeMethods.keybd_event(KEYS_CONTROL, 0, 0, IntPtr.Zero)

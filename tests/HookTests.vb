@@ -17,6 +17,17 @@ Public Class HookTests
                                      Optional Check As Action = Nothing)
         Using Other As New Form(), Box As New TextBox With {.Text = "hello World. bye now", .Dock = DockStyle.Fill}
             Other.Controls.Add(Box)
+            ' Like another process, the focused application pastes in its own time.
+            Box.ShortcutsEnabled = False
+            Dim Paste As New Timer With {.Interval = 50}
+            AddHandler Paste.Tick, Sub()
+                                       Paste.Stop()
+                                       Box.Paste()
+                                   End Sub
+            AddHandler Box.KeyDown, Sub(s, e)
+                                        If e.KeyData = (Keys.Control Or Keys.C) Then Box.Copy()
+                                        If e.KeyData = (Keys.Control Or Keys.V) Then Paste.Start()
+                                    End Sub
             Other.Show()
             Box.Select(6, 10)
             Clipboard.SetText("earlier")
