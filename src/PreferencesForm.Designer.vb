@@ -40,7 +40,7 @@ Partial Class PreferencesForm
         Me.lCapsLockOffShift = New System.Windows.Forms.Label()
         Me.cbCapsLockOnCtrl = New System.Windows.Forms.ComboBox()
         Me.lCapsLockOnControl = New System.Windows.Forms.Label()
-        Me.lld2w = New System.Windows.Forms.LinkLabel()
+        Me.llWebsite = New System.Windows.Forms.LinkLabel()
         Me.SuspendLayout()
         '
         'lCapsLockOn
@@ -230,17 +230,17 @@ Partial Class PreferencesForm
         Me.lCapsLockOnControl.TabIndex = 6
         Me.lCapsLockOnControl.Text = "Caps Lock On + Control"
         '
-        'lld2w
+        'llWebsite
         '
-        Me.lld2w.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.lld2w.AutoSize = True
-        Me.lld2w.Location = New System.Drawing.Point(171, 280)
-        Me.lld2w.Margin = New System.Windows.Forms.Padding(5)
-        Me.lld2w.Name = "lld2w"
-        Me.lld2w.Size = New System.Drawing.Size(113, 15)
-        Me.lld2w.TabIndex = 21
-        Me.lld2w.TabStop = True
-        Me.lld2w.Text = "lantevan.com"
+        Me.llWebsite.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.llWebsite.AutoSize = True
+        Me.llWebsite.Location = New System.Drawing.Point(171, 280)
+        Me.llWebsite.Margin = New System.Windows.Forms.Padding(5)
+        Me.llWebsite.Name = "llWebsite"
+        Me.llWebsite.Size = New System.Drawing.Size(113, 15)
+        Me.llWebsite.TabIndex = 21
+        Me.llWebsite.TabStop = True
+        Me.llWebsite.Text = "lantevan.com"
         '
         'PreferencesForm
         '
@@ -248,7 +248,7 @@ Partial Class PreferencesForm
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.BackColor = System.Drawing.Color.White
         Me.ClientSize = New System.Drawing.Size(296, 309)
-        Me.Controls.Add(Me.lld2w)
+        Me.Controls.Add(Me.llWebsite)
         Me.Controls.Add(Me.cbCapsLockOffCtrl)
         Me.Controls.Add(Me.lCapsLockOffControl)
         Me.Controls.Add(Me.cbCapsLockOnShift)
@@ -295,5 +295,5 @@ Partial Class PreferencesForm
     Friend WithEvents lCapsLockOffShift As System.Windows.Forms.Label
     Friend WithEvents cbCapsLockOnCtrl As System.Windows.Forms.ComboBox
     Friend WithEvents lCapsLockOnControl As System.Windows.Forms.Label
-    Friend WithEvents lld2w As System.Windows.Forms.LinkLabel
+    Friend WithEvents llWebsite As System.Windows.Forms.LinkLabel
 End Class

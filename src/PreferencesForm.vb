@@ -27,7 +27,7 @@ Partial Friend Class PreferencesForm
         ' Counts as enabled only if the Run value matches this executable's path exactly.
         cbStartup.Checked = (DirectCast(StartupKey.GetValue("SmartCapsLock", ""), String) = Common.AppExePath)
 
-        AddHandler lld2w.LinkClicked, Sub() Common.OpenURL("http://www.lantevan.com/")
+        AddHandler llWebsite.LinkClicked, Sub() Common.OpenURL("http://www.lantevan.com/")
     End Sub
 
     Private Sub cbStartup_CheckedChanged() Handles cbStartup.CheckedChanged
