@@ -25,16 +25,16 @@ Partial Friend Class PreferencesForm
         Next
 
         ' Counts as enabled only if the Run value matches this executable's path exactly.
-        cbStartup.Checked = (DirectCast(StartupKey.GetValue("SmartCapsLock", ""), String) = Common.AppExePath)
+        cbStartup.Checked = (DirectCast(StartupKey.GetValue(Common.APP_NAME, ""), String) = Common.AppExePath)
 
-        AddHandler llWebsite.LinkClicked, Sub() Common.OpenURL("http://www.lantevan.com/")
+        AddHandler llWebsite.LinkClicked, Sub() Common.OpenURL(Common.DRADERIX_LINK)
     End Sub
 
     Private Sub cbStartup_CheckedChanged() Handles cbStartup.CheckedChanged
         If cbStartup.Checked Then
-            StartupKey.SetValue("SmartCapsLock", Common.AppExePath)
+            StartupKey.SetValue(Common.APP_NAME, Common.AppExePath)
         Else
-            StartupKey.DeleteValue("SmartCapsLock", False)
+            StartupKey.DeleteValue(Common.APP_NAME, False)
         End If
     End Sub
 
